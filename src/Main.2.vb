@@ -381,7 +381,7 @@ Partial Public Class Main
             status1Update()
         End If
     End Sub
-    Private Sub Tmr5sec_Tick(sender As Object, e As EventArgs)
+    Private Sub Tmr5sec_Tick(sender As Object, e As EventArgs) Handles Tmr5sec.Tick
         If StopAll = False Then
             If Not tasks.Count.Equals(0) Then
                 If alarmAct = False Then
@@ -416,18 +416,18 @@ Partial Public Class Main
 
         End If
     End Sub
-    Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click
         Close()
     End Sub
-    Private Sub SetCOMPortToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SetCOMPortToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SetCOMPortToolStripMenuItem.Click
         Ports.Location = Me.Location
         Ports.Visible = True
     End Sub
-    Private Sub EditSettingsToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub EditSettingsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditSettingsToolStripMenuItem.Click
         Settings.Location = Me.Location
         Settings.Visible = True
     End Sub
-    Private Sub ViewDataToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ViewDataToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewDataToolStripMenuItem.Click
         ' The edit copy is refreshed from the live table before the prompt, so it matches even
         ' when editing is cancelled.
         EditalarmEvents.Clear()
@@ -446,10 +446,10 @@ Partial Public Class Main
         End If
         Data.Visible = True
     End Sub
-    Private Sub ViewLogFileToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ViewLogFileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewLogFileToolStripMenuItem.Click
         LogView.Visible = True
     End Sub
-    Private Sub StopAlarmToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub StopAlarmToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StopAlarmToolStripMenuItem.Click
         alarmActState(False)
         TmrCOM.Stop()
         TmrCPC.Stop()
@@ -478,10 +478,10 @@ Partial Public Class Main
         End Try
         Next_Alarm()
     End Sub
-    Private Sub TestAlarmCallToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TestAlarmCallToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TestAlarmCallToolStripMenuItem.Click
         Set_Test_Alarm()
     End Sub
-    Private Sub ResetPB100COMToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ResetPB100COMToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ResetPB100COMToolStripMenuItem.Click
         Try
             If Not SerialPort1.IsOpen = True Then
                 SerialPort1.Open()
@@ -496,16 +496,16 @@ Partial Public Class Main
             Exit Sub
         End Try
     End Sub
-    Private Sub SetTestNumberToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SetTestNumberToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SetTestNumberToolStripMenuItem.Click
         debugnum = InputBox("Number for test call", "Phone", debugnum)
     End Sub
-    Private Sub ViewLogFolderToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ViewLogFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewLogFolderToolStripMenuItem.Click
         Process.Start("explorer.exe", sys(5))
     End Sub
-    Private Sub CreateErrorToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CreateErrorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CreateErrorToolStripMenuItem.Click
         Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Debug test error created" & vbCrLf)
     End Sub
-    Private Sub AboutToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AboutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AboutToolStripMenuItem.Click
         Dim copy As New Point(Me.Location)
         ' Offsetting by the form's width places the window flush against the right edge of the
         ' main form.
@@ -513,14 +513,14 @@ Partial Public Class Main
         About.Location = copy
         About.Visible = True
     End Sub
-    Private Sub ViewErrorsToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ViewErrorsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewErrorsToolStripMenuItem.Click
         Dim copy As New Point(Me.Location)
         copy.Offset(Me.Width, 0)
         Errors.Location = copy
         Errors.Visible = True
         Errors.BringToFront()
     End Sub
-    Private Sub ClearErrorsToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ClearErrorsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ClearErrorsToolStripMenuItem.Click
         Errors.TBErrors.Clear()
         Errors.Visible = False
     End Sub

@@ -13,7 +13,7 @@ Partial Public Class Main
 
 #Region "status1"
     'Update status1 after it has been changed by another event
-    Private Sub Status1_TextChanged(sender As Object, e As EventArgs)
+    Private Sub Status1_TextChanged(sender As Object, e As EventArgs) Handles Status1.TextChanged
         ' Each new status message is shown for five seconds before the summary replaces it. While
         ' an alarm is active the timer stays stopped, so the alarm messages remain on screen.
         TmrStatus.Stop()
@@ -23,7 +23,7 @@ Partial Public Class Main
     End Sub
 
     'Update the status1 panel with the number of calls outstanding today and time of next call
-    Private Sub TmrStatus_Tick(sender As Object, e As EventArgs)
+    Private Sub TmrStatus_Tick(sender As Object, e As EventArgs) Handles TmrStatus.Tick
         'Call on the status1Update() sub to do the work
         TmrStatus.Stop()
         ' This is checked again because an alarm may have started during the five-second wait.
@@ -58,12 +58,12 @@ Partial Public Class Main
 #Region "Set Alarm Form"
 
     'Update dates
-    Private Sub DTPStart_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub DTPStart_ValueChanged(sender As Object, e As EventArgs) Handles DTPStart.ValueChanged
         DTPStop.MinDate = DTPStart.Value                                                             'Set the mindate for DTPStop to the value now chosen for DTPStart - this prevents 'illegal' date selections ie. end before start date
     End Sub
 
     'Display extra alarm options when more is selected
-    Private Sub ChkMore_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ChkMore_CheckedChanged(sender As Object, e As EventArgs) Handles ChkMore.CheckedChanged
         If ChkMore.Checked = True Then
             'Display extra options in the setAlarm form
             Me.Height = 228                                                                                         'Change main form height to display extra options
@@ -112,7 +112,7 @@ Partial Public Class Main
 
 
     'Alter alarm form for repeat option
-    Private Sub ChkRepeat_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ChkRepeat_CheckedChanged(sender As Object, e As EventArgs) Handles ChkRepeat.CheckedChanged
         If ChkRepeat.Checked = True Then
             'Display extra options to select from a date range
             Me.Height = 318                                                                                                                                 'Change the form height to display extra options
@@ -169,7 +169,7 @@ Partial Public Class Main
 
 
     'Select/unselect Mon-Fri checkboxes
-    Private Sub ChkWeekdays_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ChkWeekdays_CheckedChanged(sender As Object, e As EventArgs) Handles ChkWeekdays.CheckedChanged
         If ChkWeekdays.Checked Then
             'Select the entire group
             ToolTipMain.SetToolTip(ChkWeekdays, "Click to unselect all weekdays (Mo-Fr)")                                                                               'Change tooltip to reflect change of state of this control if clicked
@@ -205,7 +205,7 @@ Partial Public Class Main
 
 
     'Select/unselect Sat-Sun checkboxes
-    Private Sub ChkWeekends_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ChkWeekends_CheckedChanged(sender As Object, e As EventArgs) Handles ChkWeekends.CheckedChanged
         If ChkWeekends.Checked Then
             'Select both weekend checkboxes
             ToolTipMain.SetToolTip(ChkWeekends, "Click to unselect weekends (Sa-Su)")                                                                                   'Change tooltip to reflect change of state of this control if clicked
@@ -224,8 +224,13 @@ Partial Public Class Main
     End Sub
 
     'Reset the setAlarm form
-    Private Sub BtnReset_Click(sender As Object, e As EventArgs)
+    Private Sub BtnReset_Click(sender As Object, e As EventArgs) Handles BtnReset.Click
         Reset_Form()
+    End Sub
+
+    'Choose the audio file for this alarm; Set_Alarm stores OFDAudio.FileName in the Audio column
+    Private Sub BtnAudio_Click(sender As Object, e As EventArgs) Handles BtnAudio.Click
+        OFDAudio.ShowDialog()
     End Sub
 
     ''' <summary>
@@ -263,7 +268,7 @@ Partial Public Class Main
     End Sub
 
     'Set alarm call times when button select is clicked
-    Private Sub BtnAccept_Click(sender As Object, e As EventArgs)
+    Private Sub BtnAccept_Click(sender As Object, e As EventArgs) Handles BtnAccept.Click
         Dim check As Boolean = False                                                                                                                                    'Boolean variable declared and set to false - will be used as a flag for validating selected days
 #Region "Validation"
         'Check that a room and a time have been chosen
@@ -627,7 +632,7 @@ Partial Public Class Main
     End Sub
 
     'Check the progress of the dialing
-    Private Sub TmrDialing_Tick(sender As Object, e As EventArgs)
+    Private Sub TmrDialing_Tick(sender As Object, e As EventArgs) Handles TmrDialing.Tick
         'Wait for a response from the com Port
         TmrDialing.Stop()
         ' Reaching zero is handled before the port is read, so a reply that arrives on the last

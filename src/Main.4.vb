@@ -2,7 +2,7 @@ Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
 #Region "Timer - COM"
-    Private Sub TmrCallProgress_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub TmrCallProgress_Tick(sender As System.Object, e As System.EventArgs) Handles TmrCallProgress.Tick
         ' Stopped on entry so no tick can fire while this one blocks on the serial read. It is
         ' restarted at the end only when the status shows neither answered nor busy.
         TmrCallProgress.Stop()
@@ -75,7 +75,7 @@ Partial Public Class Main
 ErrExit:
     End Sub
 
-    Private Sub TmrCOM_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub TmrCOM_Tick(sender As System.Object, e As System.EventArgs) Handles TmrCOM.Tick
         TmrCOM.Stop()
         ' The ring time ran out without an answer. Unlike the busy path, the retry does not depend
         ' on sys(7), and the failure window always gets an entry once the limit is reached.
@@ -127,7 +127,7 @@ ErrExit:
         Next_Alarm()
     End Sub
 
-    Private Sub WMPMain_MediaError(sender As System.Object, e As AxWMPLib._WMPOCXEvents_MediaErrorEvent)
+    Private Sub WMPMain_MediaError(sender As System.Object, e As AxWMPLib._WMPOCXEvents_MediaErrorEvent) Handles WMPMain.MediaError
         TmrAudioCheck.Stop()
         WMPError = True
         Try
@@ -147,7 +147,7 @@ ErrExit:
         End If
     End Sub
 
-    Private Sub WMPMain_PlayStateChange(sender As System.Object, e As AxWMPLib._WMPOCXEvents_PlayStateChangeEvent)
+    Private Sub WMPMain_PlayStateChange(sender As System.Object, e As AxWMPLib._WMPOCXEvents_PlayStateChangeEvent) Handles WMPMain.PlayStateChange
         ' Only a clean stop releases the wait. Every other state, including transitions, keeps it
         ' held.
         If WMPError = False And WMPMain.playState = WMPLib.WMPPlayState.wmppsStopped Then
@@ -158,7 +158,7 @@ ErrExit:
         End If
     End Sub
 
-    Private Sub TmrDebug_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub TmrDebug_Tick(sender As System.Object, e As System.EventArgs) Handles TmrDebug.Tick
         Me.Text = "VWC " & Now.ToLongTimeString
     End Sub
 
@@ -178,7 +178,7 @@ ErrExit:
 
 #End Region
 
-    Private Sub TmrBeep_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub TmrBeep_Tick(sender As System.Object, e As System.EventArgs) Handles TmrBeep.Tick
         TmrBeep.Stop()
         Try
             ' Each tick sends one "M" to the controller, and the count starts at sys(8).
@@ -202,7 +202,7 @@ ErrExit:
         End If
     End Sub
 
-    Private Sub TmrCPC_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub TmrCPC_Tick(sender As System.Object, e As System.EventArgs) Handles TmrCPC.Tick
         TmrCPC.Stop()
         If SerialPort1.IsOpen = True Then
             ' Leftover controller bytes are dropped so the next status poll reads only fresh
@@ -248,7 +248,7 @@ ErrExit:
     End Sub
 
 #Region "Errors"
-    Private Sub SaveToFileToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub SaveToFileToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SaveToFileToolStripMenuItem.Click
         Dim SaveFileDialog1 As New SaveFileDialog()
 
         SaveFileDialog1.FileName = "Errorlog.txt"
@@ -271,7 +271,7 @@ ErrExit:
 #End Region
 
 #Region "Form features"
-    Private Sub CmbRoom_Click(sender As Object, e As System.EventArgs)
+    Private Sub CmbRoom_Click(sender As Object, e As System.EventArgs) Handles CmbRoom.Click
         If CmbRoom.Items.Count.Equals(0) Then
             DialogResult = MessageBox.Show("Would you like to enter room and phone data now?", "No rooms", MessageBoxButtons.YesNo)
             If DialogResult = System.Windows.Forms.DialogResult.Yes Then
@@ -282,7 +282,7 @@ ErrExit:
         End If
     End Sub
 
-    Private Sub CmbRoom_DropDown(sender As Object, e As System.EventArgs)
+    Private Sub CmbRoom_DropDown(sender As Object, e As System.EventArgs) Handles CmbRoom.DropDown
         Dim stringWidth As Integer
         Dim numItems As Integer = CmbRoom.Items.Count
         If numItems.Equals(0) Then
@@ -304,7 +304,7 @@ ErrExit:
     End Sub
 #End Region
 
-    Private Sub TmrAudioCheck_Tick(sender As Object, e As System.EventArgs)
+    Private Sub TmrAudioCheck_Tick(sender As Object, e As System.EventArgs) Handles TmrAudioCheck.Tick
         TmrAudioCheck.Stop()
         If WMPMain.playState <> WMPLib.WMPPlayState.wmppsPlaying Then
             pause = False
@@ -312,7 +312,7 @@ ErrExit:
         End If
     End Sub
 
-    Private Sub DiagnosticsToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub DiagnosticsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DiagnosticsToolStripMenuItem.Click
         Dim security As String = InputBox("Please enter security code", "Warning - For Zenvizo Electronics authorized use only")
         If security = "845464" Then
             debug = True
@@ -322,7 +322,7 @@ ErrExit:
         End If
     End Sub
 
-    Private Sub ImportToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ImportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportToolStripMenuItem.Click
         Import.Location = Me.Location
         Import.Visible = True
     End Sub
