@@ -143,9 +143,9 @@ Public Class Data
                 Exit Sub
             Else
                 For Each rows As DataGridViewRow In DGVEvents.SelectedRows
-                    ' Removing a row from a bound grid removes it from EditAlarmEvents, so
-                    ' alarmEvents stays untouched until Apply.
-                    DGVEvents.Rows.Remove(rows)
+                    ' Deleting the row's DataRowView deletes it from EditAlarmEvents and the grid,
+                    ' so alarmEvents stays untouched until Apply.
+                    CType(rows.DataBoundItem, DataRowView).Delete()
                 Next
                 ' The "Cancel" caption is the pending-changes flag that Apply and Close read.
                 BtnClose.Text = "Cancel"

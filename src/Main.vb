@@ -267,9 +267,11 @@ Partial Public Class Main
         If firsttime Then 'Tmr5sec setup
             ' Records today's day of the year as already attempted.
             Used(0) = CStr(Today.DayOfYear)
-            Open_COM()
             Load_Actions()
             Load_Today()
+            ' The port is opened after Load_Today, whose status summary would otherwise replace the
+            ' port's status at once; Status1_TextChanged brings the summary back after 5 s.
+            Open_COM()
             Tmr5sec.Enabled = True
             firsttime = False
             ' "00:00" is the time value passed for log entries that are not tied to an alarm.
