@@ -14,13 +14,17 @@ mkdir -p build
 for project in src/Zenvizo.vbproj stubs/PB100/PB100.vbproj stubs/Explorer/Explorer.vbproj; do
   dotnet build -c Release -nologo -v q -clp:NoSummary "$project"
 done
+# Mono starts a managed explorer.exe found on PATH without its folder, so PATH gets a launcher.
+mkdir -p build/bin
+printf '#!/bin/sh\nexec mono %s "$@"\n' "$root/stubs/Explorer/bin/Release/net48/explorer.exe" > build/bin/explorer.exe
+chmod +x build/bin/explorer.exe
 gcc -shared -fPIC -o build/serial-shim.so stubs/serial-shim.c -ldl
 : > "$PB100_LOG"
 socat PTY,link="$PB100_PORT",raw,echo=0 EXEC:"mono $root/stubs/PB100/bin/Release/net48/PB100.exe $phones $PB100_LOG" &
 socat_pid=$!
 trap 'kill $socat_pid 2>/dev/null' EXIT
 for _ in $(seq 100); do [ -e "$PB100_PORT" ] && break; sleep 0.1; done
-export MONO_IOMAP=all ALSA_CONFIG_PATH=$root/stubs/alsa.conf PATH=$root/stubs/Explorer/bin/Release/net48:$PATH
+export MONO_IOMAP=all ALSA_CONFIG_PATH=$root/stubs/alsa.conf PATH=$root/build/bin:$PATH
 if [ "${1:-}" = test ]; then
   dotnet build -c Release -nologo -v q -clp:NoSummary tests/Zenvizo.Tests.vbproj
   LD_PRELOAD=$root/build/serial-shim.so mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \

@@ -500,7 +500,8 @@ Partial Public Class Main
         debugnum = InputBox("Number for test call", "Phone", debugnum)
     End Sub
     Private Sub ViewLogFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewLogFolderToolStripMenuItem.Click
-        Process.Start("explorer.exe", sys(5))
+        ' Quoted, so a folder with spaces or backslashes reaches Explorer as one argument.
+        Process.Start("explorer.exe", """" & sys(5) & """")
     End Sub
     Private Sub CreateErrorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CreateErrorToolStripMenuItem.Click
         Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Debug test error created" & vbCrLf)

@@ -11,9 +11,9 @@ Public Class AlarmTests
     ''' <summary>
     ''' Schedules an alarm for this minute, lets Tmr5sec start the call and waits until it has ended.
     ''' </summary>
-    Private Shared Function CallNow(ByVal room As String, Optional ByVal retry As Integer = 0) As String()
+    Private Shared Function CallNow(ByVal room As String, Optional ByVal retry As Integer = 0, Optional ByVal audio As String = "") As String()
         Dim mark As Long = New FileInfo(DeviceLog).Length
-        AddAlarm(room, Now, retry)
+        AddAlarm(room, Now, retry, audio)
         Main.Load_Today()
         Assert.True(WaitFor(Function() Main.alarmAct, 10))
         Assert.True(WaitFor(Function() Not Main.alarmAct, 40))
@@ -139,6 +139,24 @@ Public Class AlarmTests
                  Assert.Equal("H", device.Last())
                  Assert.Contains(vbTab & "201" & vbTab & "201" & vbTab, ActivityLog().Split(ControlChars.Lf).Last(Function(l) l.Contains("Alarm Delivered")))
                  Assert.Equal(0, Main.tasks.Count)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnsweredCallWithFileAudioSaysTheTimeAndPlaysTheFileOrBeepsWhenItIsMissing()
+        OnUI(Sub()
+                 Fresh()
+                 Main.sys(0) = "File"
+                 Main.ClearErrorsToolStripMenuItem.PerformClick()
+                 Dim device As String() = CallNow("201", audio:=Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resources", "silence.wav"))
+                 Assert.DoesNotContain("M", device)
+                 Assert.Equal("H", device.Last())
+                 Assert.Contains("Alarm Delivered", ActivityLog().Split(ControlChars.Lf).Last(Function(l) l.Contains(vbTab & "201" & vbTab)))
+                 Assert.Equal("", Forms.Errors.TBErrors.Text)
+                 device = CallNow("201", audio:=Path.Combine(DataFolder, "missing.wav"))
+                 Assert.Contains("M", device)
+                 Assert.Equal("H", device.Last())
+                 Assert.Contains("Audio file error: ", ActivityLog())
              End Sub)
     End Sub
 

@@ -108,7 +108,7 @@ Friend Module Harness
     ''' <summary>
     ''' Adds a scheduled alarm the way Set_Alarm stores one, for today at the given time.
     ''' </summary>
-    Friend Function AddAlarm(ByVal room As String, ByVal time As Date, Optional ByVal retry As Integer = 0) As DataRow
+    Friend Function AddAlarm(ByVal room As String, ByVal time As Date, Optional ByVal retry As Integer = 0, Optional ByVal audio As String = "") As DataRow
         Dim row As DataRow = Main.alarmEvents.NewRow
         row("Room") = room
         row("Phone") = room
@@ -118,8 +118,8 @@ Friend Module Harness
         row("End Date") = Today.AddDays(1)
         row("Retry") = retry
         row("EventID") = Now.Ticks.ToString
-        row("Greeting") = "No"
-        row("Audio") = ""
+        row("Greeting") = If(audio = "", "No", "Yes")
+        row("Audio") = audio
         Main.alarmEvents.Rows.Add(row)
         Main.alarmEvents.WriteXml(Main.datfile)
         Return row
