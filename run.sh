@@ -3,7 +3,7 @@
 # then starts the program (./run.sh) or builds and runs the tests (./run.sh test).
 # Needs an X display: under Xvfb, run it as xvfb-run -a ./run.sh
 # Settings: PB100_PORT, the stand-in's line (/dev/ttyUSB0); PB100_PHONES, its phones file
-# (stubs/phones.txt); ALLUSERSPROFILE, the folder that holds the data folder (~/ProgramData).
+# (stubs/phones.txt); PB100_OPTIONS, -e for the revision without beep; ALLUSERSPROFILE, the folder that holds the data folder (~/ProgramData).
 set -euo pipefail
 cd "$(dirname "$0")"
 root=$PWD
@@ -20,7 +20,7 @@ printf '#!/bin/sh\nexec mono %s "$@"\n' "$root/stubs/Explorer/bin/Release/net48/
 chmod +x build/bin/explorer.exe
 gcc -shared -fPIC -o build/serial-shim.so stubs/serial-shim.c -ldl
 : > "$PB100_LOG"
-socat PTY,link="$PB100_PORT",raw,echo=0 EXEC:"mono $root/stubs/PB100/bin/Release/net48/PB100.exe $phones $PB100_LOG" &
+socat PTY,link="$PB100_PORT",raw,echo=0 EXEC:"mono $root/stubs/PB100/bin/Release/net48/PB100.exe $phones $PB100_LOG ${PB100_OPTIONS:-}" &
 socat_pid=$!
 trap 'kill $socat_pid 2>/dev/null' EXIT
 for _ in $(seq 100); do [ -e "$PB100_PORT" ] && break; sleep 0.1; done
