@@ -4,7 +4,6 @@ Public Class LogView
         ' WriteLog keeps one file a month in the log folder sys(5). The names hold the month's
         ' abbreviation, so they are ordered by when they were last written, newest first.
         LSTLogs.Items.Clear()
-        If Not My.Computer.FileSystem.DirectoryExists(Main.sys(5)) Then Exit Sub
         For Each logFile In New IO.DirectoryInfo(Main.sys(5)).GetFiles("* VWC.log").OrderByDescending(Function(f) f.LastWriteTime)
             LSTLogs.Items.Add(logFile.Name)
         Next
