@@ -3,7 +3,6 @@ Public Class LogView
     Private Sub LogView_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' WriteLog keeps one file a month in the log folder sys(5). The names hold the month's
         ' abbreviation, so they are ordered by when they were last written, newest first.
-        LSTLogs.Items.Clear()
         For Each logFile In New IO.DirectoryInfo(Main.sys(5)).GetFiles("* VWC.log").OrderByDescending(Function(f) f.LastWriteTime)
             LSTLogs.Items.Add(logFile.Name)
         Next
