@@ -105,8 +105,8 @@ Partial Public Class Main
             OFDAudio.InitialDirectory = appdata & "\Resources"
         Else
             ' The dialog opens in the folder that holds the saved audio file: "C:\Audio\greet.wav"
-            ' gives "C:\Audio". sys(1) must contain a backslash here.
-            OFDAudio.InitialDirectory = sys(1).Remove(sys(1).LastIndexOf("\"c), sys(1).Length - sys(1).LastIndexOf("\"c))
+            ' gives "C:\Audio".
+            OFDAudio.InitialDirectory = IO.Path.GetDirectoryName(sys(1))
             OFDAudio.FileName = sys(1)
         End If
         OFDAudio.Filter = "audio files (*.mp3;*.wav;*.wma)|*.mp3;*.wav;*.wma|All files (*.*)|*.*"

@@ -83,11 +83,8 @@ Partial Public Class Main
                 If String.IsNullOrEmpty(sys(1)) Then                                                                'If the registry contains no audio file name, open the file browser in the Resources subfolder
                     OFDAudio.InitialDirectory = appdata & "\Resources"
                 Else
-                    ' The text from the last backslash onward is removed to leave the folder, so
-                    ' "C:\Sounds\wake.wav" opens in "C:\Sounds". The stored path must contain a
-                    ' backslash, because LastIndexOf returns -1 without one and Remove then
-                    ' throws.
-                    OFDAudio.InitialDirectory = sys(1).Remove(sys(1).LastIndexOf("\"c), sys(1).Length - sys(1).LastIndexOf("\"c)) 'If there is a file name in the registry open the browser in the parent directory and set OFDAudio file name to
+                    ' The file's folder, so "C:\Sounds\wake.wav" opens in "C:\Sounds".
+                    OFDAudio.InitialDirectory = IO.Path.GetDirectoryName(sys(1))                                      'If there is a file name in the registry open the browser in the parent directory and set OFDAudio file name to
                     OFDAudio.FileName = sys(1)                                                                      'The file name obtained from the registry
                 End If
                 ToolTipMain.SetToolTip(BtnAudio, "Select audio file for this alarm")                                'The button can now be used to select an audio file for this alarm

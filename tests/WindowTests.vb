@@ -50,6 +50,25 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub FileAudioSavedInSettingsOpensMoreAndTheNextStartInTheFilesFolder()
+        OnUI(Sub()
+                 Fresh()
+                 Main.EditSettingsToolStripMenuItem.PerformClick()
+                 Forms.Settings.CBAudio.SelectedItem = "File"
+                 Forms.Settings.wavfile = Path.Combine(DataFolder, "greet.wav")
+                 Forms.Settings.BtnSave.PerformClick()
+                 Main.ChkMore.Checked = True
+                 Assert.Equal(DataFolder, Main.OFDAudio.InitialDirectory)
+                 Main.ChkMore.Checked = False
+                 Main.OFDAudio.InitialDirectory = ""
+                 GetType(Zenvizo.Main).GetMethod("Load_Settings", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, Nothing)
+                 Assert.Equal(DataFolder, Main.OFDAudio.InitialDirectory)
+                 Fresh()
+                 Main.Save_Settings()
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ImportAddsTheRoomsAndNumbersReadFromAFile()
         OnUI(Sub()
                  Fresh()
