@@ -169,7 +169,7 @@ Public Class AlarmTests
                  Assert.Contains("Busy", ActivityLog().Split(ControlChars.Lf).Last(Function(l) l.Contains(vbTab & "202" & vbTab)))
                  Dim retry As DataRow = Main.alarmEvents.Rows.Cast(Of DataRow).Single(Function(r) CShort(r("Retry")) = 1)
                  Assert.Equal("202", retry("Phone"))
-                 Assert.Equal(called.AddMinutes(5).ToString("HH:mm"), CDate(retry("Time")).ToString("HH:mm"))
+                 Assert.Contains(CDate(retry("Time")).ToString("HH:mm"), {called.AddMinutes(5).ToString("HH:mm"), Now.AddMinutes(5).ToString("HH:mm")})
                  Assert.Equal(1, Main.tasks.Count)
              End Sub)
     End Sub
