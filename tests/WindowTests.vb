@@ -64,7 +64,6 @@ Public Class WindowTests
                  GetType(Zenvizo.Main).GetMethod("Load_Settings", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, Nothing)
                  Assert.Equal(DataFolder, Main.OFDAudio.InitialDirectory)
                  Fresh()
-                 Main.Save_Settings()
              End Sub)
     End Sub
 
