@@ -286,18 +286,18 @@ Partial Public Class Main
                 todayEvents.Columns.Add("Greeting", Type.GetType("System.String"))
                 todayEvents.Columns.Add("Audio", Type.GetType("System.String"))
             End If
-            Dim rightNow As DateTime = DateTime.Parse(Now(), New System.Globalization.CultureInfo("en-US"), Globalization.DateTimeStyles.None)
-            ' The Days column holds two-letter day codes. With English names "Mon" becomes "Mo",
-            ' and IndexOf finds it inside a value such as "MoWeFr".
-            today = rightNow.ToString("ddd").Remove(2, 1)
+            Dim rightNow As DateTime = DateTime.Parse(Now(), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)
+            ' The Days column holds the two-letter English day codes that the day boxes store:
+            ' "Mon" becomes "Mo", and IndexOf finds it inside a value such as "MoWeFr".
+            today = rightNow.ToString("ddd", Globalization.CultureInfo.InvariantCulture).Remove(2, 1)
             For Each remind As DataRow In alarmEvents.Rows
                 rightNow = Now()
                 ' Once End Date has passed, Days is blanked. A blank Days is the marker that
                 ' deletes the row further down.
-                If rightNow.CompareTo(DateTime.Parse(remind.Item("End Date"), New System.Globalization.CultureInfo("en-US"), Globalization.DateTimeStyles.None)) > 0 Then
+                If rightNow.CompareTo(DateTime.Parse(remind.Item("End Date"), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)) > 0 Then
                     remind.Item("Days") = String.Empty
                 Else
-                    If isBetween(DateTime.Parse(remind.Item("Start Date"), New System.Globalization.CultureInfo("en-US"), Globalization.DateTimeStyles.None), DateTime.Parse(remind.Item("End date"), New System.Globalization.CultureInfo("en-US"), Globalization.DateTimeStyles.None)) Then
+                    If isBetween(DateTime.Parse(remind.Item("Start Date"), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None), DateTime.Parse(remind.Item("End date"), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)) Then
                         ' On the first load, an alarm whose time is still ahead today is queued.
                         ' One already past is either marked for deletion, if it ends today, or
                         ' recorded in Used so it is not rung again.
@@ -321,7 +321,7 @@ Partial Public Class Main
 
                                 End If
                             Else
-                                rightNow = DateTime.Parse(remind.Item("End Date"), New System.Globalization.CultureInfo("en-US"), Globalization.DateTimeStyles.None)
+                                rightNow = DateTime.Parse(remind.Item("End Date"), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)
                                 If rightNow.Date = DateAndTime.Today.Date Then
                                     remind.Item("Days") = String.Empty
                                 Else
@@ -346,7 +346,7 @@ Partial Public Class Main
 
                                 End If
                             Else
-                                If Used.Contains(remind.Item("EventID").ToString) And DateTime.Parse(remind.Item("End Date"), New System.Globalization.CultureInfo("en-US"), Globalization.DateTimeStyles.None).Date = DateAndTime.Today.Date Then
+                                If Used.Contains(remind.Item("EventID").ToString) And DateTime.Parse(remind.Item("End Date"), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None).Date = DateAndTime.Today.Date Then
                                     remind.Item("Days") = String.Empty 'blank data so future events not carried over to today on changing day
                                 End If
                             End If
@@ -388,7 +388,7 @@ Partial Public Class Main
                     tasks.Sort = "Time, EventID" 'just to be safe!
                     ' Only the first task is checked. The sort guarantees no other task is due
                     ' earlier.
-                    Dim alTime As TimeSpan = DateTime.Parse(tasks.Item(0).Item("Time"), New System.Globalization.CultureInfo("en-US"), Globalization.DateTimeStyles.None).TimeOfDay
+                    Dim alTime As TimeSpan = DateTime.Parse(tasks.Item(0).Item("Time"), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None).TimeOfDay
                     Dim sysTime As TimeSpan = Now.TimeOfDay
                     If alTime <= sysTime Then
                         Dim i As Integer = 0

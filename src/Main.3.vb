@@ -445,7 +445,7 @@ Partial Public Class Main
             selectedDays = myStrBuilder.ToString                                                    'Convert stringBuilder to a normal string
         Else
             'User has not selected a date range - a single date alarm will be created
-            selectedDays = DTPStart.Value.ToString("ddd").Remove(2, 1)   'Find the 3 letter day name for the selected date e.g. Monday = Mon then remove the extra "n" so that the title is two letters long so for Monday we have "Mo"
+            selectedDays = DTPStart.Value.ToString("ddd", Globalization.CultureInfo.InvariantCulture).Remove(2, 1)   'Find the 3 letter day name for the selected date e.g. Monday = Mon then remove the extra "n" so that the title is two letters long so for Monday we have "Mo"
         End If
         'Selected days should look like: "Su Mo Tu " 
 
@@ -498,7 +498,7 @@ Partial Public Class Main
         ' This gives the same 1/1/0001 time-only value that Set_Alarm stores.
         Dim TIMESELECTED As Date = Format(Date.Now, "h:mmtt")                                                          'Set the time of the test call to the current time
         Dim STARTDATE As Date = Date.Now                                                                              'Set start date to now
-        Dim DAYS As String = Date.Today.ToString("ddd").Remove(2, 1)                                           'Find the day for date today so this alarm can start firing today instead of waiting until next week
+        Dim DAYS As String = Date.Today.ToString("ddd", Globalization.CultureInfo.InvariantCulture).Remove(2, 1)                                           'Find the day for date today so this alarm can start firing today instead of waiting until next week
         ' The test event ends six minutes after it is created.
         Dim ENDDATE As Date = Date.Now.AddMinutes(6)
         ' The workingdata slots follow the column order used in Set_Alarm: Room, Phone, Time,
@@ -533,7 +533,7 @@ Partial Public Class Main
         ' format. At 7:58:40 with mins = 5 this gives 8:03 AM on 1/1/0001, matching how Set_Alarm
         ' stores Time.
         Dim selectedTime As Date = Format((DateTime.Now.AddMinutes(mins)), "h:mmtt")                                        'Calculate the new alarm time by adding the mins to the current time and formatting it
-        selectedDays = Date.Today.ToString("ddd").Remove(2, 1)                                                              'Find the 3 letter day name for the selected date e.g. Monday = Mon then remove the extra "n" so that the title is two letters long so for Monday we have "Mo"
+        selectedDays = Date.Today.ToString("ddd", Globalization.CultureInfo.InvariantCulture).Remove(2, 1)                                                              'Find the 3 letter day name for the selected date e.g. Monday = Mon then remove the extra "n" so that the title is two letters long so for Monday we have "Mo"
         Dim itemID As String = Now.Ticks.ToString
         Dim myEvent As DataRow = alarmEvents.NewRow                                                                         'Create the new event row
         ' The retry takes its room, phone, greeting and audio from the call just made. After a
@@ -599,12 +599,12 @@ Partial Public Class Main
     Private Sub AlarmCall()
         'Open the serial port
         If SerialPort1.IsOpen Then SerialPort1.Close()
-        SerialPort1.Open()
         Dim com As String = String.Empty                                            'String to hold any data that might need to go out to the serial port
         Dim glue As String = String.Empty                                           'String to hold any previous data that needs to be preserved and combined with current data
         Dim retry(10) As Integer                                                    'String used to find timeout for dialing -- allows timeout to be adjusted if a number is not found
         'Send the phone number to dial
         Try
+            SerialPort1.Open()
             SerialPort1.DiscardInBuffer()                                           'Discard any data left in the com port to ensure we have a clean start
             SerialPort1.DiscardOutBuffer()
             ' Commas in the extension are passed to the device unchanged as dialing pauses. They

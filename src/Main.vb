@@ -10,7 +10,7 @@ Partial Public Class Main
     ''' Index-matched to rooms, one extension per room.
     ''' </summary>
     Friend exts(0) As String       'holds the corresponding extensions
-    Friend sys(0) As String        'holds the corresponding system number for the PBX
+    Friend sys(0) As String        'holds the program's settings, the first line of vwc.sys
     ''' <summary>
     ''' Kept under the all-users profile, so every Windows account on the machine shares the same
     ''' files.

@@ -193,6 +193,7 @@ Public Class Ports
                     Main.Status1.Text = runPort & " selected: Error!"
                     Close()
                 End If
+                Exit Sub
             End If
         Catch ex As Exception
             Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com Error receiving PB-100 ID: (" & Main.sys(4).ToString & ") " & ex.Message & vbNewLine)
@@ -205,6 +206,7 @@ Public Class Ports
                 Main.Status1.Text = runPort & " selected: Error!"
                 Close()
             End If
+            Exit Sub
         End Try
 
         Close()

@@ -232,8 +232,8 @@ Public Class Settings
                     MessageBox.Show("Cannot test PB-100 during alarm", "Error")
                 Else
                     ' The port is opened if needed and left open for Main's later use.
-                    If Not Main.SerialPort1.IsOpen Then Main.SerialPort1.Open()
                     Try
+                        If Not Main.SerialPort1.IsOpen Then Main.SerialPort1.Open()
                         ' Reply "PB100" means beeps are supported, "E" means the device has no
                         ' beep support, anything else means the device was not found. A failed
                         ' read lands in the Catch below.

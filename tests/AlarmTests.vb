@@ -129,16 +129,34 @@ Public Class AlarmTests
     End Sub
 
     <Fact>
-    Public Sub AnsweredCallIsDeliveredWithTheBeepCount()
+    Public Sub AnsweredCallIsDeliveredWithTheBeepCountAndAPortGoneEndsTheCallAsAComError()
         OnUI(Sub()
                  Fresh()
-                 Dim device As String() = CallNow("201")
-                 Assert.Equal("D,201", device.First())
-                 Assert.Equal({"Q", "P", "M", "H"}, device.Skip(1).Distinct())
-                 Assert.Equal(2, device.Count(Function(c) c = "M"))
-                 Assert.Equal("H", device.Last())
-                 Assert.Contains(vbTab & "201" & vbTab & "201" & vbTab, ActivityLog().Split(ControlChars.Lf).Last(Function(l) l.Contains("Alarm Delivered")))
-                 Assert.Equal(0, Main.tasks.Count)
+                 ' A Mexican system writes dates day first, times as "07:05:00 p. m." and day names in
+                 ' Spanish; its activity log, named by the Spanish month, is removed afterwards.
+                 Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                 Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-MX")
+                 Try
+                     Dim device As String() = CallNow("201")
+                     Assert.Equal("D,201", device.First())
+                     Assert.Equal({"Q", "P", "M", "H"}, device.Skip(1).Distinct())
+                     Assert.Equal(2, device.Count(Function(c) c = "M"))
+                     Assert.Equal("H", device.Last())
+                     Assert.Contains(vbTab & "201" & vbTab & "201" & vbTab, ActivityLog().Split(ControlChars.Lf).Last(Function(l) l.Contains("Alarm Delivered")))
+                     Assert.Equal(0, Main.tasks.Count)
+                 Finally
+                     File.Delete(Path.Combine(DataFolder, Now.Year & "-" & Format(Now, "MMM") & " VWC.log"))
+                     Threading.Thread.CurrentThread.CurrentCulture = culture
+                 End Try
+                 Main.SerialPort1.Close()
+                 Main.SerialPort1.PortName = Path.Combine(DataFolder, "unplugged")
+                 Try
+                     Assert.Empty(CallNow("201"))
+                     Assert.Contains("Com error when dialing: ", ActivityLog().Split(ControlChars.Lf).Last(Function(l) l.Contains(vbTab & "201" & vbTab)))
+                 Finally
+                     Main.SerialPort1.PortName = Port
+                     Main.SerialPort1.Open()
+                 End Try
              End Sub)
     End Sub
 

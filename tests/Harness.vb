@@ -114,7 +114,7 @@ Friend Module Harness
         row("Phone") = room
         row("Time") = New Date(1, 1, 1, time.Hour, time.Minute, 0)
         row("Start Date") = Today
-        row("Days") = Today.ToString("ddd").Remove(2, 1) & " "
+        row("Days") = Today.ToString("ddd", Globalization.CultureInfo.InvariantCulture).Remove(2, 1) & " "
         row("End Date") = Today.AddDays(1)
         row("Retry") = retry
         row("EventID") = Now.Ticks.ToString

@@ -18,10 +18,20 @@ Public Class StartTests
     Public Sub PortsSelectChecksForThePB100AndSavesThePort()
         OnUI(Sub()
                  Fresh()
-                 Main.sys(4) = "COM9"
+                 ' /dev/ptmx opens a new pseudo-terminal with nothing on its other end: a port that
+                 ' opens, but no PB-100 answers.
+                 Main.sys(4) = "/dev/ptmx"
                  Main.SetCOMPortToolStripMenuItem.PerformClick()
                  Assert.True(Forms.Ports.Visible)
                  Assert.False(Main.Visible)
+                 Forms.Ports.LSTPorts.Items.Add("COM9")
+                 Forms.Ports.LSTPorts.SelectedItem = "COM9"
+                 Using answer As New DialogAnswer(DialogResult.Yes)
+                     Forms.Ports.BtnSelect.PerformClick()
+                     Assert.Contains("Use previous COM port?", answer.Shown.First())
+                     Assert.Contains("Choose another or cancel?", answer.Shown.Last())
+                 End Using
+                 Assert.True(Forms.Ports.Visible)
                  Forms.Ports.LSTPorts.SelectedItem = Port
                  Forms.Ports.BtnSelect.PerformClick()
                  Assert.Equal(Port, Main.sys(4))

@@ -46,6 +46,21 @@ Public Class WindowTests
                  Dim saved As String() = File.ReadAllLines(Path.Combine(DataFolder, "vwc.sys"))
                  Assert.Equal("3", saved(0).Split(ControlChars.Tab)(2))
                  Assert.Equal(Array.IndexOf(saved(1).Split(ControlChars.Tab), "305"), Array.IndexOf(saved(2).Split(ControlChars.Tab), "9,305"))
+                 ' Beep on a PB-100 not known to beep is tested again on Retry, here with its port gone.
+                 Main.allowbeep = False
+                 Main.SerialPort1.Close()
+                 Main.SerialPort1.PortName = Path.Combine(DataFolder, "unplugged")
+                 Try
+                     Using answer As New DialogAnswer(DialogResult.Retry)
+                         Main.EditSettingsToolStripMenuItem.PerformClick()
+                         Assert.Contains("COM port Error: (" & Port & ")", answer.Shown.Last())
+                     End Using
+                 Finally
+                     Main.SerialPort1.PortName = Port
+                     Main.SerialPort1.Open()
+                     Main.allowbeep = True
+                     Forms.Settings.Close()
+                 End Try
              End Sub)
     End Sub
 
