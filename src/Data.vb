@@ -104,7 +104,7 @@ Public Class Data
                 If Not Main.EditalarmEvents.Rows.Contains(resRow("EventID")) Then
                     Dim val As String = resRow("Room").ToString
                     Dim val1 As String = resRow("Phone").ToString
-                    Dim val2 As String = FormatDateTime(CDate(resRow("Time")), DateFormat.LongTime).ToString
+                    Dim val2 As String = FormatDateTime(CDate(resRow("Time")), DateFormat.LongTime)
                     Main.WriteLog(val, val1, val2, "Alarm Deleted: " & FormatDateTime(CDate(resRow("Start Date")), DateFormat.ShortDate) & " to " & FormatDateTime(CDate(resRow("End Date")), DateFormat.ShortDate) & " on days: " & resRow("Days").ToString)
                 End If
             Next

@@ -17,7 +17,7 @@ Partial Public Class Main
                 SerialPort1.WriteLine(action)
             Catch ex As Exception
                 Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com error requesting call progress: " & ex.Message & vbCrLf)
-                WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Com error requesting call progress: " & ex.Message)
+                WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Com error requesting call progress: " & ex.Message)
                 Next_Alarm()
                 GoTo ErrExit
             End Try
@@ -36,7 +36,7 @@ Partial Public Class Main
                     If workingdata(6) > 0 Then
                         tries = " (Retry " & workingdata(6) & ")"
                     End If
-                    WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Alarm Delivered" & tries)
+                    WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Alarm Delivered" & tries)
                     soundAlarm()
                     Exit Sub
                 ElseIf CS8100resp(1) And &H4 Then
@@ -55,16 +55,16 @@ Partial Public Class Main
                     If workingdata(6) = sys(2) Then
                         tr = " (Retry " & workingdata(6) & ", limit reached)"
                         If sys(9) = True Then
-                            Failure.TBFail.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " " & workingdata(0).ToString & " " & FormatDateTime(workingdata(2), DateFormat.LongTime).ToString & " Busy" & vbCrLf)
+                            Failure.TBFail.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " " & workingdata(0) & " " & FormatDateTime(workingdata(2), DateFormat.LongTime) & " Busy" & vbCrLf)
                         End If
                     End If
-                    WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Busy" & tr)
+                    WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Busy" & tr)
                     Next_Alarm()
                     Exit Sub
                 End If
             Catch ex As Exception
                 Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com error receiving call progress: " & ex.Message & vbCrLf)
-                WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Com error receiving call progress: " & ex.Message)
+                WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Com error receiving call progress: " & ex.Message)
                 Next_Alarm()
                 GoTo ErrExit
             End Try
@@ -88,9 +88,9 @@ ErrExit:
         End If
         If workingdata(6) = sys(2) Then
             tr = " (Retry " & workingdata(6) & ", limit reached)"
-            Failure.TBFail.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " " & workingdata(0).ToString & " " & FormatDateTime(workingdata(2), DateFormat.LongTime).ToString & " Max Ring Time" & vbCrLf)
+            Failure.TBFail.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " " & workingdata(0) & " " & FormatDateTime(workingdata(2), DateFormat.LongTime) & " Max Ring Time" & vbCrLf)
         End If
-        WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Maximum Ring Time (" & sys(3) & " seconds) Reached" & tr)
+        WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Maximum Ring Time (" & sys(3) & " seconds) Reached" & tr)
         Next_Alarm()
     End Sub
 
@@ -133,9 +133,9 @@ ErrExit:
         Try
             Dim wmp2 As WMPLib.IWMPMedia2 = CType(e.pMediaObject, WMPLib.IWMPMedia2)
             Dim wmpErr As WMPLib.IWMPErrorItem = wmp2.Error
-            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Audio file error: " & wmpErr.errorCode.ToString("X") & " in " & wmp2.sourceURL)
+            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Audio file error: " & wmpErr.errorCode.ToString("X") & " in " & wmp2.sourceURL)
         Catch ex As InvalidCastException
-            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Invalid audio file error: " & sys(1))
+            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Invalid audio file error: " & sys(1))
         End Try
         ' The error flag stays set so PlayStateChange cannot release the wait while the beeps
         ' replace the file. TmrBeep clears the flag when the beeps finish.
@@ -164,8 +164,8 @@ ErrExit:
 
     Protected Friend Sub WriteLog(ByVal room As String, ByVal phone As String, ByVal time As String, ByVal Reason As String)
         Dim logtime As String
-        logtime = Format(Now, "MM/dd/yyyy hh:mm:ss tt").ToString
-        Dim Month As String = Format(Now, "MMM").ToString
+        logtime = Format(Now, "MM/dd/yyyy hh:mm:ss tt")
+        Dim Month As String = Format(Now, "MMM")
         Dim Year As String = Now.Year.ToString
         ' There is one log per month, named "<year>-<abbreviated month> VWC.log" in the folder
         ' sys(5). The month name follows the current culture. The header is written only when the
@@ -185,7 +185,7 @@ ErrExit:
             SerialPort1.WriteLine("M")
         Catch ex As Exception
             Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com error creating beeps: " & ex.Message & vbCrLf)
-            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Com error creating beeps: " & ex.Message)
+            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Com error creating beeps: " & ex.Message)
             ' The count is reset for the next alarm, and the wait is released so the alarm still
             ' finishes.
             beeps = CInt(sys(8))
@@ -230,14 +230,14 @@ ErrExit:
                         EditalarmEvents.AcceptChanges()
                     Catch ex As Exception
                         Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Error removing completed alarm from view: " & ex.Message & vbCrLf)
-                        WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Error removing completed alarm from view: " & ex.Message)
+                        WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Error removing completed alarm from view: " & ex.Message)
                     End Try
                 End If
                 tasks.Sort = "Time, EventID"
                 status1Update()
             Catch ex As Exception
                 Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Error removing completed alarm from table: " & ex.Message & vbCrLf)
-                WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Error removing completed alarm from table: " & ex.Message)
+                WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Error removing completed alarm from table: " & ex.Message)
             End Try
             Load_Today()
         Else

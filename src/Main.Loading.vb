@@ -181,8 +181,8 @@ Partial Public Class Main
                 .Open()
             End With
         Catch x As Exception
-            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com port failed to initialize. Error: (" & sys(4).ToString() & ") " & x.Message & vbCrLf)
-            MessageBox.Show("COM port failed to initialize. Error: (" & sys(4).ToString() & ")" & vbCrLf & x.Message, "COM error")
+            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com port failed to initialize. Error: (" & sys(4) & ") " & x.Message & vbCrLf)
+            MessageBox.Show("COM port failed to initialize. Error: (" & sys(4) & ")" & vbCrLf & x.Message, "COM error")
             Ports.StartPosition = FormStartPosition.CenterScreen
             Ports.Visible = True
             Ports.Activate()
@@ -195,8 +195,8 @@ Partial Public Class Main
             SerialPort1.DiscardOutBuffer()
             SerialPort1.WriteLine("q")
         Catch x As Exception
-            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com error requesting PB-100 ID: (" & sys(4).ToString() & ") " & x.Message & vbCrLf)
-            MessageBox.Show("COM port error: (" & sys(4).ToString() & ")" & vbCrLf & x.Message, "COM error")
+            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com error requesting PB-100 ID: (" & sys(4) & ") " & x.Message & vbCrLf)
+            MessageBox.Show("COM port error: (" & sys(4) & ")" & vbCrLf & x.Message, "COM error")
             Ports.StartPosition = FormStartPosition.CenterScreen
             Ports.Visible = True
             Ports.Activate()
@@ -207,23 +207,23 @@ Partial Public Class Main
             CheckID = SerialPort1.ReadLine()
             If CheckID = "PB100" Then
                 allowbeep = True
-                Status1.Text = sys(4).ToString() & " selected: OK"
+                Status1.Text = sys(4) & " selected: OK"
             ElseIf CheckID = "E" Then
                 allowbeep = False
-                Status1.Text = sys(4).ToString() & " selected: OK, but no beep support"
-                Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " PB-100 revision does not support beep command (" & sys(4).ToString() & ")" & vbCrLf)
+                Status1.Text = sys(4) & " selected: OK, but no beep support"
+                Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " PB-100 revision does not support beep command (" & sys(4) & ")" & vbCrLf)
             Else
-                Status1.Text = sys(4).ToString() & " selected: Error: PB-100 not found"
-                Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " PB-100 not found (" & sys(4).ToString() & ")" & vbCrLf)
-                MessageBox.Show("PB-100 not found (" & sys(4).ToString() & ")", "COM error")
+                Status1.Text = sys(4) & " selected: Error: PB-100 not found"
+                Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " PB-100 not found (" & sys(4) & ")" & vbCrLf)
+                MessageBox.Show("PB-100 not found (" & sys(4) & ")", "COM error")
                 Ports.StartPosition = FormStartPosition.CenterScreen
                 Ports.Visible = True
                 Ports.Activate()
             End If
         Catch x As Exception
-            Status1.Text = sys(4).ToString() & " selected: Error: PB-100 not found"
-            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com error receiving PB-100 ID: (" & sys(4).ToString() & ") " & x.Message & vbCrLf)
-            MessageBox.Show("COM port error: (" & sys(4).ToString() & ")" & vbCrLf & x.Message, "COM error")
+            Status1.Text = sys(4) & " selected: Error: PB-100 not found"
+            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com error receiving PB-100 ID: (" & sys(4) & ") " & x.Message & vbCrLf)
+            MessageBox.Show("COM port error: (" & sys(4) & ")" & vbCrLf & x.Message, "COM error")
             Ports.StartPosition = FormStartPosition.CenterScreen
             Ports.Visible = True
             Ports.Activate()
@@ -286,7 +286,7 @@ Partial Public Class Main
                 todayEvents.Columns.Add("Greeting", Type.GetType("System.String"))
                 todayEvents.Columns.Add("Audio", Type.GetType("System.String"))
             End If
-            Dim rightNow As DateTime = DateTime.Parse(Now(), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)
+            Dim rightNow As DateTime = Now()
             ' The Days column holds the two-letter English day codes that the day boxes store:
             ' "Mon" becomes "Mo", and IndexOf finds it inside a value such as "MoWeFr".
             today = rightNow.ToString("ddd", Globalization.CultureInfo.InvariantCulture).Remove(2, 1)
@@ -294,10 +294,10 @@ Partial Public Class Main
                 rightNow = Now()
                 ' Once End Date has passed, Days is blanked. A blank Days is the marker that
                 ' deletes the row further down.
-                If rightNow.CompareTo(DateTime.Parse(remind.Item("End Date"), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)) > 0 Then
+                If rightNow.CompareTo(CDate(remind.Item("End Date"))) > 0 Then
                     remind.Item("Days") = String.Empty
                 Else
-                    If isBetween(DateTime.Parse(remind.Item("Start Date"), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None), DateTime.Parse(remind.Item("End date"), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)) Then
+                    If isBetween(CDate(remind.Item("Start Date")), CDate(remind.Item("End date"))) Then
                         ' On the first load, an alarm whose time is still ahead today is queued.
                         ' One already past is either marked for deletion, if it ends today, or
                         ' recorded in Used so it is not rung again.
@@ -321,7 +321,7 @@ Partial Public Class Main
 
                                 End If
                             Else
-                                rightNow = DateTime.Parse(remind.Item("End Date"), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None)
+                                rightNow = CDate(remind.Item("End Date"))
                                 If rightNow.Date = DateAndTime.Today.Date Then
                                     remind.Item("Days") = String.Empty
                                 Else
@@ -346,7 +346,7 @@ Partial Public Class Main
 
                                 End If
                             Else
-                                If Used.Contains(remind.Item("EventID").ToString) And DateTime.Parse(remind.Item("End Date"), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None).Date = DateAndTime.Today.Date Then
+                                If Used.Contains(remind.Item("EventID").ToString) And CDate(remind.Item("End Date")).Date = DateAndTime.Today.Date Then
                                     remind.Item("Days") = String.Empty 'blank data so future events not carried over to today on changing day
                                 End If
                             End If
@@ -388,7 +388,7 @@ Partial Public Class Main
                     tasks.Sort = "Time, EventID" 'just to be safe!
                     ' Only the first task is checked. The sort guarantees no other task is due
                     ' earlier.
-                    Dim alTime As TimeSpan = DateTime.Parse(tasks.Item(0).Item("Time"), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None).TimeOfDay
+                    Dim alTime As TimeSpan = CDate(tasks.Item(0).Item("Time")).TimeOfDay
                     Dim sysTime As TimeSpan = Now.TimeOfDay
                     If alTime <= sysTime Then
                         Dim i As Integer = 0
@@ -461,7 +461,7 @@ Partial Public Class Main
         ' The stopped alarm's EventID goes into Used so Load_Today does not queue it again today.
         ReDim Preserve Used(Used.Length)
         Used(Used.Length - 1) = workingdata(7)
-        WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Alarm stopped by menu")
+        WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Alarm stopped by menu")
         ' The port is reopened if needed so the hangup can still be sent. Failures are only logged
         ' so stopping always goes on to Next_Alarm.
         If Not SerialPort1.IsOpen = True Then

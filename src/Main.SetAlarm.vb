@@ -479,7 +479,7 @@ Partial Public Class Main
         ' The whole table is rewritten to datfile each time, not just the new row.
         alarmEvents.WriteXml(datfile)                                                                                                   'Write the datatable to the datafile
         WriteLog(CmbRoom.SelectedItem.ToString, exts(CmbRoom.SelectedIndex),
-                 FormatDateTime(selectedTime, DateFormat.LongTime).ToString, "Alarm Created: " & FormatDateTime(selectedStartDate, DateFormat.ShortDate) & " to " _
+                 FormatDateTime(selectedTime, DateFormat.LongTime), "Alarm Created: " & FormatDateTime(selectedStartDate, DateFormat.ShortDate) & " to " _
                  & FormatDateTime(singleEndDate, DateFormat.ShortDate) & " on days: " & selectedDays)                                   'Write to the log
         ' Reset_Form runs only after WriteLog has read CmbRoom.SelectedItem and SelectedIndex.
         ' Once the form is reset the index is -1, so reading them afterwards would give no room.
@@ -515,7 +515,7 @@ Partial Public Class Main
         workingdata(7) = Now.Ticks.ToString
         workingdata(8) = sys(6)
         workingdata(9) = sys(1)
-        WriteLog(TESTNAME, debugnum, FormatDateTime(TIMESELECTED, DateFormat.LongTime).ToString, "Alarm Created: " & FormatDateTime(STARTDATE, DateFormat.ShortDate) & " to " _
+        WriteLog(TESTNAME, debugnum, FormatDateTime(TIMESELECTED, DateFormat.LongTime), "Alarm Created: " & FormatDateTime(STARTDATE, DateFormat.ShortDate) & " to " _
                  & FormatDateTime(ENDDATE, DateFormat.ShortDate) & " on days: " & DAYS)                                         'Write to log
         Reset_Form()                                                                                              'Reset form to default state
         alarmActState(True)                                                                                                 'Activate alarm
@@ -614,7 +614,7 @@ Partial Public Class Main
             Status1.Text = "Starting Alarm Call for " & workingdata(0)              'Display current room on the status bar
         Catch ex As Exception
             Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com error when dialing: " & ex.Message & vbNewLine)
-            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Com error when dialing: " & ex.Message)
+            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Com error when dialing: " & ex.Message)
             Next_Alarm()                                                            'Hang up and return to normal functioning
             Exit Sub
         End Try
@@ -639,7 +639,7 @@ Partial Public Class Main
         'If we have timed out hang up and return to normal
         If DialingCounter.Equals(0) Then
             Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Timeout error after dialing" & vbNewLine)
-            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Timeout error after dialing")
+            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Timeout error after dialing")
             Next_Alarm()
             Exit Sub
         End If
@@ -669,7 +669,7 @@ Partial Public Class Main
             End If
         Catch ex As Exception
             Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com error after dialing: " & ex.Message & vbNewLine)
-            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Com error after dialing: " & ex.Message)
+            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Com error after dialing: " & ex.Message)
             Next_Alarm()
             Exit Sub
         End Try
@@ -682,7 +682,7 @@ Partial Public Class Main
             SerialPort1.ReadLine()
         Catch ex As Exception
             Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com error clearing call progress: " & ex.Message & vbNewLine)
-            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime).ToString, "Com error clearing call progress: " & ex.Message)
+            WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Com error clearing call progress: " & ex.Message)
             Next_Alarm()
             Exit Sub
         End Try

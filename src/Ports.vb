@@ -146,14 +146,14 @@ Public Class Ports
                 .Open()
             End With
         Catch ex As Exception
-            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com port failed to initialize. Error: (" & Main.sys(4).ToString & ") " & ex.Message & vbNewLine)
+            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com port failed to initialize. Error: (" & Main.sys(4) & ") " & ex.Message & vbNewLine)
             ' Retry leaves this window open so another port can be picked. Cancel marks the status
             ' as an error and closes the window.
-            DialogResult = MessageBox.Show("COM port failed to initialize! Error: (" & Main.sys(4).ToString & ") " & vbNewLine & ex.Message & vbNewLine & "Choose another or cancel?", "COM Error", MessageBoxButtons.RetryCancel, MessageBoxIcon.Error)
+            DialogResult = MessageBox.Show("COM port failed to initialize! Error: (" & Main.sys(4) & ") " & vbNewLine & ex.Message & vbNewLine & "Choose another or cancel?", "COM Error", MessageBoxButtons.RetryCancel, MessageBoxIcon.Error)
             If DialogResult = System.Windows.Forms.DialogResult.Cancel Then
                 ' An empty saved port, for example on a first run, is shown as "No COM port"
                 ' instead of a blank name.
-                Dim runPort As String = Main.sys(4).ToString()
+                Dim runPort As String = Main.sys(4)
                 If String.IsNullOrEmpty(runPort) Then
                     runPort = "No COM port"
                 End If
@@ -167,8 +167,8 @@ Public Class Ports
             Main.SerialPort1.WriteLine("q")
         Catch ex As Exception
             ' On a write failure the window stays open and the status text is not changed.
-            MessageBox.Show("COM port Error: (" & Main.sys(4).ToString & ")" & vbNewLine & ex.Message, "COM Error")
-            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com Error requesting PB-100 ID: (" & Main.sys(4).ToString & ") " & ex.Message & vbNewLine)
+            MessageBox.Show("COM port Error: (" & Main.sys(4) & ")" & vbNewLine & ex.Message, "COM Error")
+            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com Error requesting PB-100 ID: (" & Main.sys(4) & ") " & ex.Message & vbNewLine)
             Exit Sub
         End Try
 
@@ -176,17 +176,17 @@ Public Class Ports
             RecTest = Main.SerialPort1.ReadLine()
             If RecTest = "PB100" Then
                 Main.allowbeep = True
-                Main.Status1.Text = Main.sys(4).ToString & " selected: OK"
+                Main.Status1.Text = Main.sys(4) & " selected: OK"
             ElseIf RecTest = "E" Then
                 Main.allowbeep = False
-                Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " PB-100 revision does not support beep command (" & Main.sys(4).ToString & ")" & vbNewLine)
-                MessageBox.Show("PB-100 revision does not support alarm beep! (" & Main.sys(4).ToString & ")")
-                Main.Status1.Text = Main.sys(4).ToString & " selected: OK, but no beep support"
+                Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " PB-100 revision does not support beep command (" & Main.sys(4) & ")" & vbNewLine)
+                MessageBox.Show("PB-100 revision does not support alarm beep! (" & Main.sys(4) & ")")
+                Main.Status1.Text = Main.sys(4) & " selected: OK, but no beep support"
             Else
-                Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " PB-100 not found (" & Main.sys(4).ToString & ")" & vbNewLine)
-                DialogResult = MessageBox.Show("Error: PB-100 not found! (" & Main.sys(4).ToString & ")" & vbNewLine & "Choose another or cancel?", "COM Error", MessageBoxButtons.RetryCancel, MessageBoxIcon.Error)
+                Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " PB-100 not found (" & Main.sys(4) & ")" & vbNewLine)
+                DialogResult = MessageBox.Show("Error: PB-100 not found! (" & Main.sys(4) & ")" & vbNewLine & "Choose another or cancel?", "COM Error", MessageBoxButtons.RetryCancel, MessageBoxIcon.Error)
                 If DialogResult = System.Windows.Forms.DialogResult.Cancel Then
-                    Dim runPort As String = Main.sys(4).ToString()
+                    Dim runPort As String = Main.sys(4)
                     If String.IsNullOrEmpty(runPort) Then
                         runPort = "No COM port"
                     End If
@@ -196,10 +196,10 @@ Public Class Ports
                 Exit Sub
             End If
         Catch ex As Exception
-            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com Error receiving PB-100 ID: (" & Main.sys(4).ToString & ") " & ex.Message & vbNewLine)
+            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com Error receiving PB-100 ID: (" & Main.sys(4) & ") " & ex.Message & vbNewLine)
             DialogResult = MessageBox.Show("Error: PB-100 not found!" & vbNewLine & "Choose another or cancel?", "COM Error", MessageBoxButtons.RetryCancel, MessageBoxIcon.Error)
             If DialogResult = System.Windows.Forms.DialogResult.Cancel Then
-                Dim runPort As String = Main.sys(4).ToString()
+                Dim runPort As String = Main.sys(4)
                 If String.IsNullOrEmpty(runPort) Then
                     runPort = "No COM port!"
                 End If

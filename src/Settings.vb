@@ -79,11 +79,11 @@ Public Class Settings
             ReDim exts(0)
         End If
         If String.IsNullOrEmpty(rooms(0)) Then
-            rooms(0) = TBRoom.Text.ToString
-            exts(0) = TBExt.Text.ToString
+            rooms(0) = TBRoom.Text
+            exts(0) = TBExt.Text
         ElseIf BtnAdd.Text = "Update" Then
-            rooms(editIndex) = TBRoom.Text.ToString
-            exts(editIndex) = TBExt.Text.ToString
+            rooms(editIndex) = TBRoom.Text
+            exts(editIndex) = TBExt.Text
             BtnAdd.Text = "Add"
             BtnDel.Text = "Delete"
             editIndex = -1
@@ -91,8 +91,8 @@ Public Class Settings
             a = rooms.Length
             ReDim Preserve rooms(a)
             ReDim Preserve exts(a)
-            rooms(a) = TBRoom.Text.ToString
-            exts(a) = TBExt.Text.ToString
+            rooms(a) = TBRoom.Text
+            exts(a) = TBExt.Text
         End If
         ' Sorting rooms as keys moves exts with them, so pairs stay matched. This is a string
         ' sort, so "10" comes before "9".
@@ -239,8 +239,8 @@ Public Class Settings
                         ' read lands in the Catch below.
                         Main.SerialPort1.WriteLine("q")
                     Catch ex As Exception
-                        Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com Error requesting PB-100 ID: (" & sys(4).ToString & ") " & ex.Message & vbNewLine)
-                        MessageBox.Show("COM port Error: (" & sys(4).ToString & ")" & vbNewLine & ex.Message, "COM Error")
+                        Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com Error requesting PB-100 ID: (" & sys(4) & ") " & ex.Message & vbNewLine)
+                        MessageBox.Show("COM port Error: (" & sys(4) & ")" & vbNewLine & ex.Message, "COM Error")
                         Exit Sub
                     End Try
                     Try
@@ -251,18 +251,18 @@ Public Class Settings
                             CBBeeps.Visible = True
                         ElseIf m3 = "E" Then
                             Main.allowbeep = False
-                            Main.Status1.Text = sys(4).ToString & " selected: OK, but no beep support"
-                            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " PB-100 revision does not support beep command (" & sys(4).ToString & ")" & vbNewLine)
-                            MessageBox.Show("PB-100 revision does not support alarm beep (" & sys(4).ToString & ")", "COM Error")
+                            Main.Status1.Text = sys(4) & " selected: OK, but no beep support"
+                            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " PB-100 revision does not support beep command (" & sys(4) & ")" & vbNewLine)
+                            MessageBox.Show("PB-100 revision does not support alarm beep (" & sys(4) & ")", "COM Error")
                         Else
-                            Main.Status1.Text = sys(4).ToString & " selected: Error: PB-100 not found"
-                            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " PB-100 not found (" & sys(4).ToString & ")" & vbNewLine)
-                            MessageBox.Show("PB-100 not found (" & sys(4).ToString & ")", "COM Error")
+                            Main.Status1.Text = sys(4) & " selected: Error: PB-100 not found"
+                            Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " PB-100 not found (" & sys(4) & ")" & vbNewLine)
+                            MessageBox.Show("PB-100 not found (" & sys(4) & ")", "COM Error")
                         End If
                     Catch ex As Exception
-                        Main.Status1.Text = sys(4).ToString & " selected: Error: PB-100 not found"
-                        Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com Error receiving PB-100 ID: (" & sys(4).ToString & ") " & ex.Message & vbNewLine)
-                        MessageBox.Show("PB-100 not found (" & sys(4).ToString & ")", "COM Error")
+                        Main.Status1.Text = sys(4) & " selected: Error: PB-100 not found"
+                        Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com Error receiving PB-100 ID: (" & sys(4) & ") " & ex.Message & vbNewLine)
+                        MessageBox.Show("PB-100 not found (" & sys(4) & ")", "COM Error")
                     End Try
                 End If
             End If
