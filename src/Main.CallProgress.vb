@@ -6,15 +6,12 @@ Partial Public Class Main
         ' Stopped on entry so no tick can fire while this one blocks on the serial read. It is
         ' restarted at the end only when the status shows neither answered nor busy.
         TmrCallProgress.Stop()
-        Dim action As String = String.Empty
-        Dim contactr As String = String.Empty
         Dim CS8100resp(10) As Integer
         ' Polling continues only while the ring-time timer is still running. Once TmrCOM fires,
         ' its own handler closes the call as unanswered.
         If TmrCOM.Enabled And alarmAct = True Then
             Try
-                action = "P"
-                SerialPort1.WriteLine(action)
+                SerialPort1.WriteLine("P")
             Catch ex As Exception
                 Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com error requesting call progress: " & ex.Message & vbCrLf)
                 WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Com error requesting call progress: " & ex.Message)

@@ -37,9 +37,9 @@ Partial Public Class Main
         If StopAll Then
             Status1.Text = "All Alarms Disabled!"
         Else
-            Dim index As New String("s")                                                        'String used throughout the program to change the word 'call': call/calls
+            Dim plural As String = "s"                                                         'The ending that makes 'call' plural: call/calls
             ' The word "call" gets its "s" for every count except one.
-            If tasks.Count.Equals(1) Then index = String.Empty                                  'If there is only one cal due today we don't add the "s" to call
+            If tasks.Count.Equals(1) Then plural = String.Empty                                 'If there is only one call due today we don't add the "s" to call
             If tasks.Count.Equals(0) Then
                 'No alarms due today
                 Status1.Text = "No calls scheduled today"
@@ -47,7 +47,7 @@ Partial Public Class Main
                 ' tasks(0) is taken as the next call, so the view must be sorted by Time in
                 ' ascending order. The result reads, for example, "3 calls today. Next call time
                 ' 7:05 AM".
-                Status1.Text = tasks.Count.ToString & " call" & index & " today. Next call time " _
+                Status1.Text = tasks.Count.ToString & " call" & plural & " today. Next call time " _
                     & Format(tasks(0).Item("Time"), "h:mm tt")                                  'Set the text to reflect the number of calls and time of next call
             End If
         End If
@@ -412,12 +412,12 @@ Partial Public Class Main
         'Read time from the set alarm form and construct time String to enter into the DataTable
 
         'Is the Time AM or PM
-        Dim AMPM As New String("AM")
+        Dim AMPM As String = "AM"
         If RadPM.Checked = True Then AMPM = "PM"
 
         'Use SetAlarm form entries to create a suitable enddate for a single date alarm
         Dim singleEndDate As Date = DateAdd(DateInterval.Hour, 1, Date.Parse(DTPStart.Text & " " & CmbHour.Text & ":" & CmbMinute.Text & ":00" & AMPM))
-        Dim selectedDays As New String(String.Empty)
+        Dim selectedDays As String = String.Empty
         Dim selectedStartDate As Date = Date.Parse(DTPStart.Text & " " & CmbHour.Text & ":" & CmbMinute.Text & ":00" & AMPM)
         ' The date part is fixed so that Time holds only the time of day. For example, 7:05 PM is
         ' stored as 19:05 on 1/1/0001. The "1/1" reads the same whether the culture puts month or
@@ -599,9 +599,6 @@ Partial Public Class Main
     Private Sub AlarmCall()
         'Open the serial port
         If SerialPort1.IsOpen Then SerialPort1.Close()
-        Dim com As String = String.Empty                                            'String to hold any data that might need to go out to the serial port
-        Dim glue As String = String.Empty                                           'String to hold any previous data that needs to be preserved and combined with current data
-        Dim retry(10) As Integer                                                    'String used to find timeout for dialing -- allows timeout to be adjusted if a number is not found
         'Send the phone number to dial
         Try
             SerialPort1.Open()
@@ -609,8 +606,7 @@ Partial Public Class Main
             SerialPort1.DiscardOutBuffer()
             ' Commas in the extension are passed to the device unchanged as dialing pauses. They
             ' are what the timeout below counts.
-            com = "D," & workingdata(1)                                             'Build the dial command
-            SerialPort1.WriteLine(com)
+            SerialPort1.WriteLine("D," & workingdata(1))                            'Send the dial command
             Status1.Text = "Starting Alarm Call for " & workingdata(0)              'Display current room on the status bar
         Catch ex As Exception
             Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " Com error when dialing: " & ex.Message & vbNewLine)
@@ -620,10 +616,7 @@ Partial Public Class Main
         End Try
         'Wait for dialing to finish and good quality connection obtained - use a regex expression to find the number of commas in the phone number to add to a timeout value
         DialingCounter = 15                                                         'This counter is just for the dialing
-        Dim Extcode As String = workingdata(1)                                      'Get the number to dial
-        Dim Pattern As String = ","                                                 'Create the regex pattern String
-        Dim commaRegex As Regex = New Regex(Pattern, RegexOptions.IgnoreCase)       'Create the regex test
-        Dim count As Integer = commaRegex.Matches(Extcode).Count                    'Assign number of commas present to variable count
+        Dim count As Integer = Regex.Matches(workingdata(1), ",").Count             'Count the commas in the number to dial
         DialingCounter = DialingCounter + (count * 2)                               'Add two seconds timeout for each pause that is required to allow for a call
         TmrDialing.Start()
     End Sub
@@ -654,9 +647,6 @@ Partial Public Class Main
 
     'Continue setting up the alarm call
     Private Sub AlarmCall2()
-        Dim com As String = String.Empty                                        'String to hold any data that might need to go out to the serial port
-        Dim glue As String = String.Empty                                       'String to hold any previous data that needs to be preserved and combined with current data
-        Dim retry(10) As Integer                                                'String used to find timeout for dialing -- allows timeout to be adjusted if a number is not found
         Try
             ' ReadLine throws a TimeoutException if no full line arrives within one second. The
             ' Catch below logs that as a dialing error and hangs up.
@@ -675,8 +665,7 @@ Partial Public Class Main
         End Try
         'Get rid of the call progress message
         Try
-            com = "Q"                                                             'Clear call progress readout on the device
-            SerialPort1.WriteLine(com)
+            SerialPort1.WriteLine("Q")                                              'Clear call progress readout on the device
             ' The reply to "Q" is read and thrown away so it isn't taken as a response later. This
             ' read uses the one-second ReadTimeout set above.
             SerialPort1.ReadLine()
