@@ -5,8 +5,6 @@ Imports Zenvizo.My.Resources
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
-
     ''' <summary>
     ''' Switches every alarm off: stops timers and playback, flips the menu item to offer
     ''' re-enabling, then hangs up the line. Serial failures go to the error list instead of

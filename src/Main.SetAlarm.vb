@@ -3,14 +3,6 @@ Imports System.Text.RegularExpressions
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
-    'Declare global fields
-    '===============================================================================
-#Region "Global Variables"
-#End Region
-
-#Region "Controls"
-#End Region
-
 #Region "status1"
     'Update status1 after it has been changed by another event
     Private Sub Status1_TextChanged(sender As Object, e As EventArgs) Handles Status1.TextChanged

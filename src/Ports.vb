@@ -43,7 +43,7 @@ Public Class Ports
 
                 DialogResult = MessageBox.Show("COM port failed to initialize. Error: (" & LSTPorts.SelectedItem.ToString & ")" & vbNewLine & ex.Message & vbNewLine & "Use previous COM port?", "COM Error", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
 
-                ' If DialogResult is Yes, then .
+                ' Yes goes back to the previous port.
                 If DialogResult = System.Windows.Forms.DialogResult.Yes Then
                     Last_Port()
                 End If
@@ -58,7 +58,7 @@ Public Class Ports
 
                 DialogResult = MessageBox.Show("COM port error: (" & LSTPorts.SelectedItem.ToString & ")" & vbNewLine & ex.Message & vbNewLine & "Use previous COM port?", "COM Error", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
 
-                ' If DialogResult is Yes, then .
+                ' Yes goes back to the previous port.
                 If DialogResult = System.Windows.Forms.DialogResult.Yes Then
                     Last_Port()
                 End If
@@ -87,7 +87,7 @@ Public Class Ports
 
                     DialogResult = MessageBox.Show("Error: PB-100 not found! (" & LSTPorts.SelectedItem.ToString & ")" & vbNewLine & "Use previous COM port?", "COM Error", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
 
-                    ' If DialogResult is Yes, then .
+                    ' Yes goes back to the previous port.
                     If DialogResult = System.Windows.Forms.DialogResult.Yes Then
                         Last_Port()
                     End If
@@ -97,7 +97,7 @@ Public Class Ports
 
                 DialogResult = MessageBox.Show("Error: PB-100 not found!" & vbNewLine & "Use previous COM port?", "COM Error", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
 
-                ' If DialogResult is Yes, then .
+                ' Yes goes back to the previous port.
                 If DialogResult = System.Windows.Forms.DialogResult.Yes Then
                     Last_Port()
                 End If
