@@ -58,7 +58,7 @@ Partial Public Class Main
     Private Sub ChkMore_CheckedChanged(sender As Object, e As EventArgs) Handles ChkMore.CheckedChanged
         If ChkMore.Checked = True Then
             'Display extra options in the setAlarm form
-            Me.Height = 228                                                                                         'Change main form height to display extra options
+            Me.Height = MidWin                                                                                      'Change main form height to display extra options
             BtnAccept.Location = New Point(65, 152)                                                                 'Set new location for accept button
             BtnReset.Location = New Point(142, 152)                                                                 'Set new location for reset button
             PBAlarm.Location = New Point(9, 152)                                                                    'Set new location for alarm icon
@@ -90,7 +90,7 @@ Partial Public Class Main
             ChkRepeat.Visible = False                                                                               'Hide controls
             ChkTime.Visible = False                                                                                 'Hide controls
             BtnAudio.Visible = False                                                                                'Hide controls
-            Me.Height = 199                                                                                         'Change the height of the main form back to its original setting
+            Me.Height = MinWin                                                                                      'Change the height of the main form back to its original setting
             BtnAccept.Location = New Point(65, 123)                                                                 'Change location of accept button back to original
             BtnReset.Location = New Point(142, 123)                                                                 'Change location of reset button back to original
             PBAlarm.Location = New Point(9, 123)                                                                    'Change location of WAC bell back to original
@@ -104,7 +104,7 @@ Partial Public Class Main
     Private Sub ChkRepeat_CheckedChanged(sender As Object, e As EventArgs) Handles ChkRepeat.CheckedChanged
         If ChkRepeat.Checked = True Then
             'Display extra options to select from a date range
-            Me.Height = 318                                                                                                                                 'Change the form height to display extra options
+            Me.Height = MaxWin                                                                                                                              'Change the form height to display extra options
             BtnAccept.Location = New Point(65, 244)                                                                                                         'Set new location for accept button
             BtnReset.Location = New Point(142, 244)                                                                                                         'Set new location for reset button allow for the new controls added to this form
             PBAlarm.Location = New Point(9, 244)                                                                                                            'Set new location for alarm icon 
@@ -132,7 +132,7 @@ Partial Public Class Main
             DTPStop.MinDate = DTPStart.Value                                                                                                                'Set the minimum date for the stop date to the start date
         Else
             'Remove extra options
-            Me.Height = 228                                                                                                                                 'Change main form height back to original setting
+            Me.Height = MidWin                                                                                                                              'Change main form height back to original setting
             BtnAccept.Location = New Point(65, 152)                                                                                                         'Set new location for accept button to allow for removal of controls 
             BtnReset.Location = New Point(142, 152)                                                                                                         'Set new location for reset button to allow for removal of controls 
             PBAlarm.Location = New Point(9, 152)                                                                                                            'Set new location for alarm icon to allow for removal of controls
