@@ -1,6 +1,6 @@
 Public Class Data
 
-    Private Sub Data_Load(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub Data_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
 
         ' With alarms enabled the screen is view-only; otherwise Main is hidden until FormClosing
         ' shows it again.
@@ -102,10 +102,10 @@ Public Class Data
                 ' Rows missing from the edit copy are the deletions; they must be logged before
                 ' alarmEvents is cleared. Rows.Contains requires a primary key on EditalarmEvents.
                 If Not Main.EditalarmEvents.Rows.Contains(resRow("EventID")) Then
-                    Dim val As String = resRow("Room").ToString
-                    Dim val1 As String = resRow("Phone").ToString
-                    Dim val2 As String = FormatDateTime(CDate(resRow("Time")), DateFormat.LongTime)
-                    Main.WriteLog(val, val1, val2, "Alarm Deleted: " & FormatDateTime(CDate(resRow("Start Date")), DateFormat.ShortDate) & " to " & FormatDateTime(CDate(resRow("End Date")), DateFormat.ShortDate) & " on days: " & resRow("Days").ToString)
+                    Dim room As String = resRow("Room").ToString
+                    Dim phone As String = resRow("Phone").ToString
+                    Dim time As String = FormatDateTime(CDate(resRow("Time")), DateFormat.LongTime)
+                    Main.WriteLog(room, phone, time, "Alarm Deleted: " & FormatDateTime(CDate(resRow("Start Date")), DateFormat.ShortDate) & " to " & FormatDateTime(CDate(resRow("End Date")), DateFormat.ShortDate) & " on days: " & resRow("Days").ToString)
                 End If
             Next
             ' The whole schedule is replaced by the edited copy rather than having single rows
@@ -142,10 +142,10 @@ Public Class Data
             If Not (DGVEvents.SelectedRows.Count > 0) Then
                 Exit Sub
             Else
-                For Each rows As DataGridViewRow In DGVEvents.SelectedRows
+                For Each row As DataGridViewRow In DGVEvents.SelectedRows
                     ' Deleting the row's DataRowView deletes it from EditAlarmEvents and the grid,
                     ' so alarmEvents stays untouched until Apply.
-                    CType(rows.DataBoundItem, DataRowView).Delete()
+                    CType(row.DataBoundItem, DataRowView).Delete()
                 Next
                 ' The "Cancel" caption is the pending-changes flag that Apply and Close read.
                 BtnClose.Text = "Cancel"

@@ -43,19 +43,19 @@ Partial Public Class Main
                     If sys(7) = True And workingdata(6) < sys(2) Then
                         Set_Retry_Alarm(5, CInt(workingdata(6) + 1))
                     End If
-                    Dim tr As String = String.Empty
+                    Dim tries As String = String.Empty
                     If workingdata(6) > 0 Then
-                        tr = " (Retry " & workingdata(6) & ")"
+                        tries = " (Retry " & workingdata(6) & ")"
                     End If
                     ' The limit counts as reached only on an exact match. The failure window gets
                     ' an entry only when sys(9) is set.
                     If workingdata(6) = sys(2) Then
-                        tr = " (Retry " & workingdata(6) & ", limit reached)"
+                        tries = " (Retry " & workingdata(6) & ", limit reached)"
                         If sys(9) = True Then
                             Failure.TBFail.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " " & workingdata(0) & " " & FormatDateTime(workingdata(2), DateFormat.LongTime) & " Busy" & vbCrLf)
                         End If
                     End If
-                    WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Busy" & tr)
+                    WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Busy" & tries)
                     Next_Alarm()
                     Exit Sub
                 End If
@@ -79,15 +79,15 @@ ErrExit:
         If workingdata(6) < sys(2) Then
             Set_Retry_Alarm(5, CInt(workingdata(6) + 1))
         End If
-        Dim tr As String = String.Empty
+        Dim tries As String = String.Empty
         If workingdata(6) > 0 Then
-            tr = " (Retry " & workingdata(6) & ")"
+            tries = " (Retry " & workingdata(6) & ")"
         End If
         If workingdata(6) = sys(2) Then
-            tr = " (Retry " & workingdata(6) & ", limit reached)"
+            tries = " (Retry " & workingdata(6) & ", limit reached)"
             Failure.TBFail.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " " & workingdata(0) & " " & FormatDateTime(workingdata(2), DateFormat.LongTime) & " Max Ring Time" & vbCrLf)
         End If
-        WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Maximum Ring Time (" & sys(3) & " seconds) Reached" & tr)
+        WriteLog(workingdata(0), workingdata(1), FormatDateTime(workingdata(2), DateFormat.LongTime), "Maximum Ring Time (" & sys(3) & " seconds) Reached" & tries)
         Next_Alarm()
     End Sub
 

@@ -3,19 +3,19 @@ Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
     Private Sub Load_Settings()
-        Dim commands() As String
+        Dim fields() As String
         Dim delimiter As String = Chr(9)
-        Dim currentField As Short = 0
-        Dim tempList As String = Environ("ALLUSERSPROFILE") & "\Application Data"
+        Dim currentLine As Short = 0
+        Dim rootFolder As String = Environ("ALLUSERSPROFILE") & "\Application Data"
 
         ' The paths are set only when the profile path contains ProgramData. Otherwise appdata,
-        ' datfile and sysfile keep the values they already hold, and tempList stays on the
+        ' datfile and sysfile keep the values they already hold, and rootFolder stays on the
         ' Application Data folder.
         If Environ("ALLUSERSPROFILE").Contains("ProgramData") Then
             appdata = Environ("ALLUSERSPROFILE") & "\Zenvizo\Wake Up Caller"
             datfile = appdata & "\vwc.dat"
             sysfile = appdata & "\vwc.sys"
-            tempList = Environ("ALLUSERSPROFILE")
+            rootFolder = Environ("ALLUSERSPROFILE")
         End If
 
         If My.Computer.FileSystem.FileExists(sysfile) Then
@@ -23,18 +23,18 @@ Partial Public Class Main
             Using reader As New Microsoft.VisualBasic.FileIO.TextFieldParser(sysfile) 'live data infile
                 reader.SetDelimiters(delimiter)
                 While Not (reader.EndOfData)
-                    commands = reader.ReadFields()
-                    If (currentField = 0) Then
-                        ReDim sys(commands.Length - 1)
-                        System.Array.Copy(commands, sys, commands.Length)
-                    ElseIf (currentField = 1) Then
-                        ReDim rooms(commands.Length - 1)
-                        System.Array.Copy(commands, rooms, commands.Length)
-                    ElseIf (currentField = 2) Then
-                        ReDim exts(commands.Length - 1)
-                        System.Array.Copy(commands, exts, commands.Length)
+                    fields = reader.ReadFields()
+                    If (currentLine = 0) Then
+                        ReDim sys(fields.Length - 1)
+                        System.Array.Copy(fields, sys, fields.Length)
+                    ElseIf (currentLine = 1) Then
+                        ReDim rooms(fields.Length - 1)
+                        System.Array.Copy(fields, rooms, fields.Length)
+                    ElseIf (currentLine = 2) Then
+                        ReDim exts(fields.Length - 1)
+                        System.Array.Copy(fields, exts, fields.Length)
                     End If
-                    currentField += 1
+                    currentLine += 1
                 End While
             End Using
 
@@ -81,7 +81,7 @@ Partial Public Class Main
 
             ' Both folders must exist before Save_Settings opens sysfile for writing.
             Try
-                My.Computer.FileSystem.CreateDirectory(tempList & "\Zenvizo")
+                My.Computer.FileSystem.CreateDirectory(rootFolder & "\Zenvizo")
             Catch ex As Exception
                 MessageBox.Show("Error creating Zenvizo directory: " & ex.Message)
             End Try
@@ -272,7 +272,7 @@ Partial Public Class Main
     Protected Friend Sub Load_Today()
         If StopAll = False Then
             todayEvents.Clear()
-            Dim today As String
+            Dim todayCode As String
             If todayEvents.Columns.Count.Equals(0) Then
                 todayEvents.Columns.Add("Room", Type.GetType("System.String"))
                 todayEvents.Columns.Add("Phone", Type.GetType("System.String"))
@@ -289,7 +289,7 @@ Partial Public Class Main
             Dim rightNow As DateTime = Now()
             ' The Days column holds the two-letter English day codes that the day boxes store:
             ' "Mon" becomes "Mo", and IndexOf finds it inside a value such as "MoWeFr".
-            today = rightNow.ToString("ddd", Globalization.CultureInfo.InvariantCulture).Remove(2, 1)
+            todayCode = rightNow.ToString("ddd", Globalization.CultureInfo.InvariantCulture).Remove(2, 1)
             For Each remind As DataRow In alarmEvents.Rows
                 rightNow = Now()
                 ' Once End Date has passed, Days is blanked. A blank Days is the marker that
@@ -304,7 +304,7 @@ Partial Public Class Main
                         If firsttime = True Then
                             rightNow = Now()
                             If (rightNow.TimeOfDay.CompareTo(CDate(remind.Item("Time")).TimeOfDay) < 1) Or (Not lastloadday = DateAndTime.Today.Day) Then 'should always load if after midnight
-                                If remind.Item("Days").ToString.IndexOf(today) > -1 Then 'bug here if data lacks valid end date
+                                If remind.Item("Days").ToString.IndexOf(todayCode) > -1 Then 'bug here if data lacks valid end date
                                     Try
                                         ' workingdata(7) is the EventID of the alarm being
                                         ' handled, and it is skipped so a reload does not queue it
@@ -333,7 +333,7 @@ Partial Public Class Main
                             ' Used holds the EventIDs already handled since midnight. A day change
                             ' reloads every event regardless.
                             If Not Used.Contains(remind.Item("EventID").ToString) Or (Not lastloadday = DateAndTime.Today.Day) Then 'check if event has been used since midnight
-                                If remind.Item("Days").ToString.IndexOf(today) <> -1 Then
+                                If remind.Item("Days").ToString.IndexOf(todayCode) <> -1 Then
                                     Try
                                         If Not String.IsNullOrEmpty(workingdata(7)) AndAlso remind("EventID").ToString <> workingdata(7) Then
                                             todayEvents.ImportRow(remind) 'check we are not reloading current alarm when form is reloaded

@@ -164,12 +164,12 @@ Partial Public Class Main
     Protected Function beforeTime(ByVal Alarm As Date, Optional ByVal Adjust As Double = 0) As Boolean
         'Returns true if current time is before alarm time excluding the date
         beforeTime = False
-        Dim Now As Date
+        Dim CurrentTime As Date
         ' Formatting to "HH:mm" and parsing back drops the date and the seconds, so both sides
         ' land on the same date and only the clock time is compared. Adjust shifts now by that
         ' many minutes first, and the shift wraps at midnight: 23:58 plus 5 becomes 00:03.
         If Date.TryParseExact(Format(DateAdd(DateInterval.Minute, Adjust, System.DateTime.Now), "HH:mm"), "HH:mm", New CultureInfo("en-US"),
-                              DateTimeStyles.None, Now) = False Then
+                              DateTimeStyles.None, CurrentTime) = False Then
             MessageBox.Show("Error Converting Current Time", "Time Error")
             Return False
         Else
@@ -179,7 +179,7 @@ Partial Public Class Main
                 Return False
             Else
                 ' A strictly greater test, so an alarm in the current minute counts as not before.
-                If Date.Compare(AlarmTime, Now) > 0 Then
+                If Date.Compare(AlarmTime, CurrentTime) > 0 Then
                     beforeTime = True
                 End If
                 Return beforeTime

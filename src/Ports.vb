@@ -245,7 +245,7 @@ Public Class Ports
         Main.Visible = True 'enable again
     End Sub
 
-    Private Sub LogFolderSelect_Click(sender As System.Object, e As System.EventArgs) Handles BtnLogFolderSelect.Click
+    Private Sub BtnLogFolderSelect_Click(sender As System.Object, e As System.EventArgs) Handles BtnLogFolderSelect.Click
         Dim folder As New FolderBrowserDialog
 
         folder.Description = "Please select folder for log files"

@@ -34,7 +34,7 @@ Partial Class Settings
         Me.BtnSave = New System.Windows.Forms.Button()
         Me.BtnPrevAudio = New System.Windows.Forms.Button()
         Me.BtnSelAudio = New System.Windows.Forms.Button()
-        Me.ChKTime = New System.Windows.Forms.CheckBox()
+        Me.ChkTime = New System.Windows.Forms.CheckBox()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.CBAudio = New System.Windows.Forms.ComboBox()
         Me.BtnCancel = New System.Windows.Forms.Button()
@@ -175,17 +175,17 @@ Partial Class Settings
         Me.ToolTipSettings.SetToolTip(Me.BtnSelAudio, "Select audio file to play")
         Me.BtnSelAudio.UseVisualStyleBackColor = True
         '
-        'ChKTime
+        'ChkTime
         '
-        Me.ChKTime.AutoSize = True
-        Me.ChKTime.CheckAlign = System.Drawing.ContentAlignment.BottomRight
-        Me.ChKTime.Location = New System.Drawing.Point(6, 48)
-        Me.ChKTime.Name = "ChKTime"
-        Me.ChKTime.Size = New System.Drawing.Size(128, 17)
-        Me.ChKTime.TabIndex = 103
-        Me.ChKTime.Text = "Say time before audio"
-        Me.ToolTipSettings.SetToolTip(Me.ChKTime, "Select to have greeting and time played before audio")
-        Me.ChKTime.UseVisualStyleBackColor = True
+        Me.ChkTime.AutoSize = True
+        Me.ChkTime.CheckAlign = System.Drawing.ContentAlignment.BottomRight
+        Me.ChkTime.Location = New System.Drawing.Point(6, 48)
+        Me.ChkTime.Name = "ChkTime"
+        Me.ChkTime.Size = New System.Drawing.Size(128, 17)
+        Me.ChkTime.TabIndex = 103
+        Me.ChkTime.Text = "Say time before audio"
+        Me.ToolTipSettings.SetToolTip(Me.ChkTime, "Select to have greeting and time played before audio")
+        Me.ChkTime.UseVisualStyleBackColor = True
         '
         'Label5
         '
@@ -388,7 +388,7 @@ Partial Class Settings
         Me.TabPage2.Controls.Add(Me.TBSelAudio)
         Me.TabPage2.Controls.Add(Me.BtnPrevAudio)
         Me.TabPage2.Controls.Add(Me.BtnSelAudio)
-        Me.TabPage2.Controls.Add(Me.ChKTime)
+        Me.TabPage2.Controls.Add(Me.ChkTime)
         Me.TabPage2.Controls.Add(Me.CBAudio)
         Me.TabPage2.Controls.Add(Me.Label5)
         Me.TabPage2.Location = New System.Drawing.Point(4, 22)
@@ -468,7 +468,7 @@ Partial Class Settings
     Friend WithEvents ToolTipSettings As System.Windows.Forms.ToolTip
     Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents ChKTime As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkTime As System.Windows.Forms.CheckBox
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage

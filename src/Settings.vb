@@ -21,9 +21,9 @@ Public Class Settings
         CBRetry.SelectedItem = sys(2)
         CBRingCount.SelectedItem = sys(3)
         If sys(6) = "Yes" Then
-            ChKTime.Checked = True
+            ChkTime.Checked = True
         Else
-            ChKTime.Checked = False
+            ChkTime.Checked = False
         End If
         ' sys(7) and sys(9) must hold Boolean text such as "True" or "False", the form CStr writes
         ' on Save. Other text makes CBool throw.
@@ -38,7 +38,7 @@ Public Class Settings
     ''' Runs on every close, including after Save, so Main is always shown again at this window's
     ''' position and reset.
     ''' </summary>
-    Private Sub FrmClose_Click(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.FormClosing
+    Private Sub Settings_FormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.FormClosing
         Main.Location = Me.Location
         Main.Visible = True
         Main.Reset_Form()
@@ -59,7 +59,7 @@ Public Class Settings
         Next
     End Sub
     Private Sub BtnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAdd.Click 'Add room and extension to list
-        Dim a As Integer
+        Dim newIndex As Integer
         If Trim(TBRoom.Text) = "" Then
             TBRoom.Focus()
             MessageBox.Show("Room name cannot be blank!", "Error")
@@ -88,11 +88,11 @@ Public Class Settings
             BtnDel.Text = "Delete"
             editIndex = -1
         Else
-            a = rooms.Length
-            ReDim Preserve rooms(a)
-            ReDim Preserve exts(a)
-            rooms(a) = TBRoom.Text
-            exts(a) = TBExt.Text
+            newIndex = rooms.Length
+            ReDim Preserve rooms(newIndex)
+            ReDim Preserve exts(newIndex)
+            rooms(newIndex) = TBRoom.Text
+            exts(newIndex) = TBExt.Text
         End If
         ' Sorting rooms as keys moves exts with them, so pairs stay matched. This is a string
         ' sort, so "10" comes before "9".
@@ -177,7 +177,7 @@ Public Class Settings
             End If
             sys(2) = CBRetry.SelectedItem
             sys(3) = CBRingCount.SelectedItem
-            If ChKTime.Checked Then
+            If ChkTime.Checked Then
                 sys(6) = "Yes"
             Else
                 sys(6) = "No"
@@ -214,7 +214,7 @@ Public Class Settings
         ' type are turned back on.
         BtnSelAudio.Enabled = False
         BtnPrevAudio.Enabled = False
-        ChKTime.Visible = False
+        ChkTime.Visible = False
         LblBeep.Visible = False
         CBBeeps.Visible = False
         WMPSettings.Ctlcontrols.stop()
@@ -223,11 +223,11 @@ Public Class Settings
         If CBAudio.SelectedItem = "File" Then 'setup Form for audio file
             BtnSelAudio.Enabled = True
             BtnPrevAudio.Enabled = True
-            ChKTime.Visible = True
+            ChkTime.Visible = True
         ElseIf CBAudio.SelectedItem = "Beep" And Not Main.allowbeep Then 'Test if PB-100 revision can beep
             DialogResult = MessageBox.Show("PB-100 revision does not support beep command," & vbNewLine & "retest PB-100 for beep support or cancel?", "Beep command support error", MessageBoxButtons.RetryCancel, MessageBoxIcon.Error)
             If DialogResult = Windows.Forms.DialogResult.Retry Then
-                Dim m3 As String = String.Empty
+                Dim CheckID As String = String.Empty
                 If Main.alarmAct Then
                     MessageBox.Show("Cannot test PB-100 during alarm", "Error")
                 Else
@@ -244,12 +244,12 @@ Public Class Settings
                         Exit Sub
                     End Try
                     Try
-                        m3 = Main.SerialPort1.ReadLine
-                        If m3 = "PB100" Then
+                        CheckID = Main.SerialPort1.ReadLine
+                        If CheckID = "PB100" Then
                             Main.allowbeep = True
                             LblBeep.Visible = True
                             CBBeeps.Visible = True
-                        ElseIf m3 = "E" Then
+                        ElseIf CheckID = "E" Then
                             Main.allowbeep = False
                             Main.Status1.Text = sys(4) & " selected: OK, but no beep support"
                             Errors.TBErrors.AppendText(FormatDateTime(Now, DateFormat.GeneralDate) & " PB-100 revision does not support beep command (" & sys(4) & ")" & vbNewLine)
