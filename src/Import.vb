@@ -27,7 +27,7 @@ Public Class Import
     End Sub
 
     Private Sub BtnImport_Click(sender As Object, e As EventArgs) Handles BtnImport.Click
-        Dim a As Integer
+        Dim newIndex As Integer
         For Each row As DataGridViewRow In DGVImport.Rows
             ' As in Settings' Add, an empty list or a blank first slot is filled before the arrays
             ' grow.
@@ -39,11 +39,11 @@ Public Class Import
                 Main.rooms(0) = row.Cells(0).Value.ToString
                 Main.exts(0) = row.Cells(1).Value.ToString
             Else
-                a = Main.rooms.Length
-                ReDim Preserve Main.rooms(a)
-                ReDim Preserve Main.exts(a)
-                Main.rooms(a) = row.Cells(0).Value.ToString
-                Main.exts(a) = row.Cells(1).Value.ToString
+                newIndex = Main.rooms.Length
+                ReDim Preserve Main.rooms(newIndex)
+                ReDim Preserve Main.exts(newIndex)
+                Main.rooms(newIndex) = row.Cells(0).Value.ToString
+                Main.exts(newIndex) = row.Cells(1).Value.ToString
             End If
         Next
         ' Sorting rooms as keys moves exts with them, so pairs stay matched.
