@@ -24,8 +24,7 @@ Partial Public Class Main
         WriteLog("", "", "00:00", "All alarms disabled")
         DisableAllAlarmsToolStripMenuItem.Text = "Enable &All Alarms"
         DisableAllAlarmsToolStripMenuItem.ToolTipText = "Enable all alarm calls"
-        ' False compares equal to 0 in VB, so this branch runs only when the port is closed.
-        If SerialPort1.IsOpen = 0 Then
+        If Not SerialPort1.IsOpen Then
             Try
                 SerialPort1.Open()
             Catch ex As Exception
